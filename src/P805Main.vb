@@ -987,7 +987,7 @@ Public Class P805Main
 
         'Disable Dither controls if frequency is less than 1000Hz.
 
-        If (ccFrequency.Value < 1000) Then
+        If (mFrequency.Value < 1000) Then
             AdvancedSettings.GroupBox4.Enabled = False      'Disable Dither controls if frequency is less than 1000Hz.
             If (ditherEn = -1) Then                         'Disable dither if it is currently forced on
                 ditherEn = 0
@@ -1409,7 +1409,7 @@ Public Class P805Main
 
         'Disable Dither controls if frequency is less than 1000Hz.
 
-        If (ccFrequency.Value < 1000) Then
+        If (phFrequency.Value < 1000) Then
             AdvancedSettings.GroupBox4.Enabled = False      'Disable Dither controls if frequency is less than 1000Hz.
             If (ditherEn = -1) Then                         'Disable dither if it is currently forced on
                 ditherEn = 0
@@ -1468,8 +1468,6 @@ Public Class P805Main
             wbuffer(5) = Asc(Mid(c, 4, 1))
 
         End If
-
-        SendUSBCommand(wbuffer, Nbytes, RBytes)
 
         If cmdSuccess = 0 Then
 

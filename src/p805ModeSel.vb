@@ -9,6 +9,7 @@ Public Class P805ModeSel
     End Sub
 
     Private Sub phSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles phSelect.Click
-
+        P805Main.Show()
+        Me.Hide()
     End Sub
 End Class

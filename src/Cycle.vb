@@ -1,0 +1,3 @@
+Public Class Cycle
+
+End Class

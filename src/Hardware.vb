@@ -1,0 +1,25 @@
+Public Class Hardware
+
+    ''' <summary>
+    ''' p805Module opens its own handle on the device while this window is open.
+    ''' </summary>
+    Private Sub Hardware_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        hwStatus.Text = ConnectP805()
+    End Sub
+
+    Private Sub AnalogOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalogOff.Click
+        hwStatus.Text = SetAnalogOff()
+    End Sub
+
+    Private Sub AnalogOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalogOn.Click
+        hwStatus.Text = SetAnalogOn()
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        hwStatus.Text = SaveConfiguration()
+    End Sub
+
+    Private Sub Hardware_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        CloseDevice()
+    End Sub
+End Class

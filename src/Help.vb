@@ -1,0 +1,3 @@
+Public Class Help
+
+End Class

@@ -1,0 +1,3 @@
+Public Class saveSettings
+
+End Class
