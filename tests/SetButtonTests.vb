@@ -176,15 +176,19 @@ Public Class SetButtonTests
             End Sub)
     End Sub
 
-    <Fact>
-    Sub ForcedOnDitherIsSwitchedOffBelow1000Hz()
+    <Theory>
+    <InlineData(0)>
+    <InlineData(3)>
+    Sub ForcedOnDitherIsSwitchedOffBelow1000Hz(mode As Integer)
         Run(Sub()
                 SLABHIDtoUART.Settings("KQ") = -1
-                Dim main = Connect(3)
-                main.phFrequency.Value = 500
-                main.phFSet.PerformClick()
+                Dim main = Connect(mode)
+                Dim frequency = If(mode = 0, main.mFrequency, main.phFrequency)
+                frequency.Value = 500
+                Dim setButton = If(mode = 0, main.mFrqSet, main.phFSet)
+                setButton.PerformClick()
                 Assert.Equal({"KQS*", "HZ0500*"}, SLABHIDtoUART.Received.Skip(8))
-                Assert.Equal("Hold Frequency set. Dither Not available if frequency less than 1000Hz.", main.MessageCenter.Text)
+                Assert.EndsWith("set. Dither Not available if frequency less than 1000Hz.", main.MessageCenter.Text)
                 Assert.False(App.Forms.AdvancedSettings.GroupBox4.Enabled)
             End Sub)
     End Sub

@@ -34,6 +34,10 @@ Public Class WindowTests
                 Assert.Equal("300", advanced.ditherFBox.Text)
                 Assert.Equal(1, advanced.DitherCmdSrc.SelectedIndex)
                 Assert.False(advanced.GroupBox4.Enabled)
+                advanced.Close()
+                main.AdvancedToolStripMenuItem.PerformClick()
+                Assert.True(App.Forms.AdvancedSettings.Visible)
+                Assert.False(App.Forms.AdvancedSettings.GroupBox4.Enabled)
             End Sub)
     End Sub
 
