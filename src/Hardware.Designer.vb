@@ -28,7 +28,12 @@ Partial Class Hardware
         Me.AnalogOff = New System.Windows.Forms.Button
         Me.AnalogOn = New System.Windows.Forms.Button
         Me.SaveButton = New System.Windows.Forms.Button
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.EnableOff = New System.Windows.Forms.Button
+        Me.EnableOn = New System.Windows.Forms.Button
+        Me.ReadButton = New System.Windows.Forms.Button
         Me.GroupBox1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
         Me.SuspendLayout()
         '
         'Label1
@@ -79,19 +84,59 @@ Partial Class Hardware
         '
         'SaveButton
         '
-        Me.SaveButton.Location = New System.Drawing.Point(184, 120)
+        Me.SaveButton.Location = New System.Drawing.Point(450, 120)
         Me.SaveButton.Name = "SaveButton"
         Me.SaveButton.Size = New System.Drawing.Size(88, 34)
-        Me.SaveButton.TabIndex = 3
+        Me.SaveButton.TabIndex = 5
         Me.SaveButton.Text = "Save Configuration"
         Me.SaveButton.UseVisualStyleBackColor = True
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.EnableOff)
+        Me.GroupBox2.Controls.Add(Me.EnableOn)
+        Me.GroupBox2.Location = New System.Drawing.Point(278, 44)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(260, 55)
+        Me.GroupBox2.TabIndex = 3
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "ENL/IN2 Enable Input"
+        '
+        'EnableOff
+        '
+        Me.EnableOff.Location = New System.Drawing.Point(6, 19)
+        Me.EnableOff.Name = "EnableOff"
+        Me.EnableOff.Size = New System.Drawing.Size(75, 23)
+        Me.EnableOff.TabIndex = 0
+        Me.EnableOff.Text = "Off"
+        Me.EnableOff.UseVisualStyleBackColor = True
+        '
+        'EnableOn
+        '
+        Me.EnableOn.Location = New System.Drawing.Point(87, 19)
+        Me.EnableOn.Name = "EnableOn"
+        Me.EnableOn.Size = New System.Drawing.Size(75, 23)
+        Me.EnableOn.TabIndex = 1
+        Me.EnableOn.Text = "On"
+        Me.EnableOn.UseVisualStyleBackColor = True
+        '
+        'ReadButton
+        '
+        Me.ReadButton.Location = New System.Drawing.Point(356, 120)
+        Me.ReadButton.Name = "ReadButton"
+        Me.ReadButton.Size = New System.Drawing.Size(88, 34)
+        Me.ReadButton.TabIndex = 4
+        Me.ReadButton.Text = "Read Configuration"
+        Me.ReadButton.UseVisualStyleBackColor = True
         '
         'Hardware
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(284, 166)
+        Me.ClientSize = New System.Drawing.Size(550, 166)
         Me.Controls.Add(Me.SaveButton)
+        Me.Controls.Add(Me.ReadButton)
+        Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.hwStatus)
         Me.Controls.Add(Me.Label1)
@@ -99,6 +144,8 @@ Partial Class Hardware
         Me.Text = "Hardware"
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -109,5 +156,9 @@ Partial Class Hardware
     Friend WithEvents AnalogOff As System.Windows.Forms.Button
     Friend WithEvents AnalogOn As System.Windows.Forms.Button
     Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents EnableOff As System.Windows.Forms.Button
+    Friend WithEvents EnableOn As System.Windows.Forms.Button
+    Friend WithEvents ReadButton As System.Windows.Forms.Button
 
 End Class

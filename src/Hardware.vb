@@ -15,6 +15,18 @@ Public Class Hardware
         hwStatus.Text = SetAnalogOn()
     End Sub
 
+    Private Sub EnableOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableOff.Click
+        hwStatus.Text = SetAnalogP805(0)
+    End Sub
+
+    Private Sub EnableOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableOn.Click
+        hwStatus.Text = SetAnalogP805(1)
+    End Sub
+
+    Private Sub ReadButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadButton.Click
+        hwStatus.Text = ReadConfiguration()
+    End Sub
+
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         hwStatus.Text = SaveConfiguration()
     End Sub

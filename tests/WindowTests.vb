@@ -123,6 +123,21 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Sub HardwareEnablesTheInputAndReadsTheConfiguration()
+        Run(Sub()
+                Dim main = Connect(0)
+                main.HWToolStripMenuItem.PerformClick()
+                Dim hardware = App.Forms.Hardware
+                hardware.EnableOn.PerformClick()
+                Assert.Equal("X1*", Sent())
+                Assert.Equal("ENL/IN2 Input updated", hardware.hwStatus.Text)
+                hardware.ReadButton.PerformClick()
+                Assert.Equal({"X1*", "Q*", "RD*"}, SLABHIDtoUART.Received.Skip(9))
+                Assert.Equal("Configuration Read", hardware.hwStatus.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub PeakAndHoldOpensTheMainWindow()
         Run(Sub()
                 App.Forms.P805ModeSel.Show()
