@@ -190,16 +190,16 @@ Public Class P805Main
                                                     settingError.Show()
                                                 End If
 
+                                                connected = True
+
+                                                HWToolStripMenuItem.Enabled = True
+                                                CommandInterfaceToolStripMenuItem.Enabled = True
+                                                SaveButton.Enabled = True
+                                                ReadButton.Enabled = True
+
                                             Else
                                                 MessageCenter.Text = "Device not found"
                                             End If
-
-                                            connected = True
-
-                                            HWToolStripMenuItem.Enabled = True
-                                            CommandInterfaceToolStripMenuItem.Enabled = True
-                                            SaveButton.Enabled = True
-                                            ReadButton.Enabled = True
 
                                         Else    'Wrong number of bytes received
                                             MessageCenter.Text = "Bad Data"
@@ -208,6 +208,11 @@ Public Class P805Main
                                         MessageCenter.Text = "Bad Data"
                                     End If
                                 End If
+                            End If
+
+                            ' A device that did not connect is closed, so the next Connect opens it afresh.
+                            If (connected = False) Then
+                                Status = HidUart_Close(m_hiduart)
                             End If
                         End If
                     Else
@@ -783,19 +788,18 @@ Public Class P805Main
                     TDuty.Enabled = False
                     TDutySetButton.Enabled = False
 
-                End If
+                    If (connected = True) Then
+                        SendUSBCommand(wbuffer, Nbytes, RBytes)
 
-                If (connected = True) Then
-                    SendUSBCommand(wbuffer, Nbytes, RBytes)
-
-                    If cmdSuccess = 0 Then
-                        settingsChanged = True
-                    ElseIf cmdSuccess = 4 Then
-                        MessageCenter.Text = "Command Error"
-                    Else
-                        MessageCenter.Text = "Device Error"
+                        If cmdSuccess = 0 Then
+                            settingsChanged = True
+                        ElseIf cmdSuccess = 4 Then
+                            MessageCenter.Text = "Command Error"
+                        Else
+                            MessageCenter.Text = "Device Error"
+                        End If
+                        cmdSuccess = 0
                     End If
-                    cmdSuccess = 0
                 End If
 
             Else
@@ -1742,6 +1746,8 @@ Public Class P805Main
         End If
         If cmdSuccess = 0 Then
             readK6()
+        End If
+        If cmdSuccess = 0 Then
             ' Limits are set before any Value below is assigned, so the device values fall inside
             ' the new ranges.
             ccFrequency.Minimum = minfreq

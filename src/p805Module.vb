@@ -149,10 +149,10 @@ Module p805Module
                                             hVersion = s.Substring(17, 5)
                                             sVersion = s.Substring(28, 5)
                                             returnMessage = "Device connected"
+                                            connected = True
                                         Else
                                             returnMessage = "Device not found"
                                         End If
-                                        connected = True
                                     Else
                                         returnMessage = "Bad Data"
                                     End If
@@ -346,8 +346,14 @@ Module p805Module
                 cmdBuffer(1) = &H44S 'D
                 cmdBuffer(2) = &H2AS
                 SendUSBCommand(cmdBuffer, Nbytes, RBytes)
-                returnMessage = "Configuration Read"
             End If
+        End If
+        If cmdSuccess = 0 Then
+            returnMessage = "Configuration Read"
+        ElseIf cmdSuccess = 2 Then
+            returnMessage = "Device Not Found"
+        Else
+            returnMessage = "Device Error"
         End If
         Return returnMessage
     End Function

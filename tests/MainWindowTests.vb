@@ -30,6 +30,7 @@ Public Class MainWindowTests
                 Assert.Equal(message, main.MessageCenter.Text)
                 Assert.DoesNotContain("Q*", SLABHIDtoUART.Received)
                 Assert.Equal("", main.ModeSetting.Text)
+                Assert.False(main.ReadButton.Enabled)
             End Sub)
     End Sub
 
