@@ -145,7 +145,10 @@ Public Class P805Main
                     If (Status = HID_UART_SUCCESS) Then
                         If (device_open) Then
 
-                            Status = HidUart_SetUartConfig(m_hiduart, 9600, 3, 0, 0, 0)
+                            Status = HidUart_SetUartConfig(m_hiduart, 9600, HID_UART_DATA_BITS.HID_UART_EIGHT_DATA_BITS, _
+                            HID_UART_PARITY.HID_UART_NO_PARITY, _
+                            HID_UART_FLOW_CONTROL.HID_UART_NO_FLOW_CONTROL, _
+                            HID_UART_STOP_BITS.HID_UART_SHORT_STOP_BIT)
                             ' Every later write and read on this handle runs synchronously on the
                             ' UI thread under these timeouts.
                             Status = HidUart_SetTimeouts(m_hiduart, 2000, 1000)
