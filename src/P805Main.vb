@@ -578,7 +578,7 @@ Public Class P805Main
 
     End Sub
 
-    Private Sub HWStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HWToolStripMenuItem.Click
+    Private Sub HWToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HWToolStripMenuItem.Click
         If (connected = True) Then
             Hardware.Show()
         End If
@@ -633,16 +633,16 @@ Public Class P805Main
         wbuffer(2) = 68     'D
         wbuffer(5) = 42     '*
 
-        Dim ccsp As Integer
-        ccsp = Convert.ToInt32(TDuty.Value)
+        Dim duty As Integer
+        duty = Convert.ToInt32(TDuty.Value)
         Dim c As String
-        c = ccsp
+        c = duty
         ' The payload is two digits clamped to 10 to 90, which matches the TDuty range. For
         ' example, 40 becomes "KUD40*".
-        If (ccsp < 10) Then
+        If (duty < 10) Then
             wbuffer(3) = 49     '1
             wbuffer(4) = 48     '0 
-        ElseIf (ccsp > 90) Then
+        ElseIf (duty > 90) Then
             wbuffer(3) = 57     '9
             wbuffer(4) = 48     '0
 
@@ -1345,41 +1345,41 @@ Public Class P805Main
         wbuffer(1) = 84     'T
         wbuffer(7) = 42     '*
 
-        Dim pc As Integer
+        Dim timeout As Integer
         Dim c As String
 
         ' In the msec range the box holds the device value times 100, so it is divided back down
         ' here. Convert.ToInt32 rounds to nearest with halves to even, so 2549 sends 25 and the
         ' box is rewritten to 2500, and 2450 sends 24.
         If (peakTORng.SelectedIndex = 1) Then   ' Time units are "msec"
-            pc = Convert.ToInt32(peakTimeout.Value / 100)
-            peakTimeout.Value = pc * 100
+            timeout = Convert.ToInt32(peakTimeout.Value / 100)
+            peakTimeout.Value = timeout * 100
         Else
-            pc = Convert.ToInt32(peakTimeout.Value)
+            timeout = Convert.ToInt32(peakTimeout.Value)
         End If
 
-        c = pc
+        c = timeout
         ' The five-digit field is zero-padded on the left, so 500 becomes "KT00500*". The usec
         ' maximum of 25000 is the largest value that fits.
-        If (pc < 10) Then
+        If (timeout < 10) Then
             wbuffer(2) = 48     '0
             wbuffer(3) = 48     '0
             wbuffer(4) = 48     '0
             wbuffer(5) = 48     '0
             wbuffer(6) = Asc(Mid(c, 1, 1))
-        ElseIf (pc < 100) Then
+        ElseIf (timeout < 100) Then
             wbuffer(2) = 48     '0
             wbuffer(3) = 48     '0
             wbuffer(4) = 48     '0
             wbuffer(5) = Asc(Mid(c, 1, 1))
             wbuffer(6) = Asc(Mid(c, 2, 1))
-        ElseIf (pc < 1000) Then
+        ElseIf (timeout < 1000) Then
             wbuffer(2) = 48     '0
             wbuffer(3) = 48     '0
             wbuffer(4) = Asc(Mid(c, 1, 1))
             wbuffer(5) = Asc(Mid(c, 2, 1))
             wbuffer(6) = Asc(Mid(c, 3, 1))
-        ElseIf (pc < 10000) Then
+        ElseIf (timeout < 10000) Then
             wbuffer(2) = 48     '0
             wbuffer(3) = Asc(Mid(c, 1, 1))
             wbuffer(4) = Asc(Mid(c, 2, 1))
