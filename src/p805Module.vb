@@ -339,14 +339,12 @@ Module p805Module
         cmdBuffer(1) = &H2AS
         SendUSBCommand(cmdBuffer, Nbytes, RBytes)
         If cmdSuccess = 0 Then
-            If cmdSuccess = 0 Then
-                RBytes = 14
-                Nbytes = 3
-                cmdBuffer(0) = &H52S 'R
-                cmdBuffer(1) = &H44S 'D
-                cmdBuffer(2) = &H2AS
-                SendUSBCommand(cmdBuffer, Nbytes, RBytes)
-            End If
+            RBytes = 14
+            Nbytes = 3
+            cmdBuffer(0) = &H52S 'R
+            cmdBuffer(1) = &H44S 'D
+            cmdBuffer(2) = &H2AS
+            SendUSBCommand(cmdBuffer, Nbytes, RBytes)
         End If
         If cmdSuccess = 0 Then
             returnMessage = "Configuration Read"
